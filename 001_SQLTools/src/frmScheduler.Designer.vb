@@ -99,6 +99,7 @@ Partial Class frmScheduler
         resources.ApplyResources(Me.PictureBox2, "PictureBox2")
         Me.PictureBox2.Name = "PictureBox2"
         Me.PictureBox2.TabStop = False
+        Me.PictureBox2.AllowDrop = True
         '
         'Label2
         '

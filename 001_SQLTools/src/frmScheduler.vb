@@ -208,7 +208,7 @@ Public Class frmScheduler
 
     End Function
 
-    Private Sub Picturebox1_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs)
+    Private Sub Picturebox1_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles PictureBox2.DragDrop
         Dim strFileName As String
         Dim astrFiles() As String
         Dim myformats() As String = e.Data.GetFormats(True)
@@ -303,7 +303,7 @@ Public Class frmScheduler
         Return strDestFileName
 
     End Function
-    Private Sub PictureBox1_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs)
+    Private Sub PictureBox1_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles PictureBox2.DragEnter
 
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             e.Effect = DragDropEffects.Copy
@@ -325,7 +325,7 @@ Public Class frmScheduler
 
         Try
 
-            myLen = InStrRev(strPath.Trim, "\")
+            myLen = InStrRev(strPath.Trim, System.IO.Path.DirectorySeparatorChar)
 
             If myLen = 0 Then
                 'No FileName
@@ -343,7 +343,7 @@ Public Class frmScheduler
     End Function
     Private Sub MsnPopUpAlert2Ctl1_CloseButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MsnPopUpAlert2Ctl1.CloseButtonClick
 
-        Me.MsnPopUpAlert2Ctl1.Visible = True
+        Me.MsnPopUpAlert2Ctl1.Visible = False
 
     End Sub
 

@@ -30,6 +30,23 @@ Public Class frmSchedulerTests
         End Using
     End Function
 
+    ' Raises a protected event method of the control, as Windows Forms does for a real drop or click.
+    Private Sub Raise(ByVal control As Control, ByVal eventMethod As String, ByVal args As EventArgs)
+        GetType(Control).GetMethod(eventMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {args})
+    End Sub
+
+    Private Function Drop(ByVal data As DataObject) As List(Of String)
+        Dim picture As Control = Find("PictureBox2")
+        Assert.True(picture.AllowDrop)
+        Dim args As New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+        Raise(picture, "OnDragEnter", args)
+        Assert.Equal(DragDropEffects.Copy, args.Effect)
+        Using answerer As New DialogAnswerer(Nothing)
+            Raise(picture, "OnDragDrop", args)
+            Return answerer.Messages
+        End Using
+    End Function
+
     <Fact>
     Public Sub OpensWithTheInstructions()
         Assert.Equal(resources.GetString("InfInstructions"), Find("lblHelp").Text)
@@ -60,5 +77,41 @@ Public Class frmSchedulerTests
     <Fact>
     Public Sub NoLicenceFileEndsInTheSignUpNotFoundBox()
         Assert.Equal({resources.GetString("ErrSignUpNotFound")}, Register("Ann", "ann@example.com", "P-1", Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub DroppedFileBecomesTheLicence()
+        Dim licence As String = Path.Combine(Path.GetTempPath(), "dropped.bin")
+        File.WriteAllBytes(licence, {1, 2, 3})
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {licence})
+
+        Assert.Contains(resources.GetString("InfFileCopied"), Drop(data))
+        Assert.Equal({CByte(1), CByte(2), CByte(3)}, File.ReadAllBytes("License.dat"))
+    End Sub
+
+    <Fact>
+    Public Sub DataOfAnotherKindIsRefused()
+        Dim args As New DragEventArgs(New DataObject(DataFormats.Text, "text"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        Raise(Find("PictureBox2"), "OnDragEnter", args)
+        Assert.Equal(DragDropEffects.None, args.Effect)
+    End Sub
+
+    <Fact>
+    Public Sub DroppedMailAttachmentBecomesTheLicence()
+        Dim selection As String = Path.Combine(Path.GetTempPath(), "outlook-selection")
+        If Directory.Exists(selection) Then Directory.Delete(selection, True)
+        Directory.CreateDirectory(Path.Combine(selection, "mail1"))
+        File.WriteAllBytes(Path.Combine(selection, "mail1", "licence.bin"), {4, 5, 6})
+        Environment.SetEnvironmentVariable("OUTLOOK_SELECTION", selection)
+
+        Assert.Equal({resources.GetString("InfFileCopied")}, Drop(New DataObject("FileGroupDescriptor", New MemoryStream())))
+        Assert.Equal({CByte(4), CByte(5), CByte(6)}, File.ReadAllBytes("License.dat"))
+    End Sub
+
+    <Fact>
+    Public Sub CloseBoxHidesThePopup()
+        Dim popup As Control = Find("MsnPopUpAlert2Ctl1")
+        Raise(popup, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, popup.Width - 10, 10, 0))
+        Assert.False(popup.Visible)
     End Sub
 End Class
