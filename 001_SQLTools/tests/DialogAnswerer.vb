@@ -1,4 +1,4 @@
-' Answers the modal windows that frmScheduler opens, as the user would: notes the text of each message
+' Answers the modal windows that frmScheduler and frmBBS open, as the user would: notes the text of each message
 ' box and closes it; fills the file dialog with the licence file and clicks Open, or cancels it when
 ' there is no licence file.
 Friend Class DialogAnswerer

@@ -11,8 +11,7 @@ Partial Public Class frmBBS
     End Sub
 
 Private Sub ReadTextToBBS()
-    ' Any failure, including a missing readme, is swallowed, leaving the list empty or partly
-    ' filled.
+    ' Any failure, including a missing readme, is handed on to the caller, which reports it.
     Try
         Dim line As String
         Dim rdr As IO.StreamReader = New IO.StreamReader(SharedThings.GetThisDir + "\readme.txt")
@@ -25,6 +24,7 @@ Private Sub ReadTextToBBS()
         Loop Until line Is Nothing
         rdr.Close()
     Catch ex As Exception
+        Throw
     End Try
 End Sub
 
@@ -33,7 +33,7 @@ Private Sub frmBBS_Load(ByVal sender As System.Object, ByVal e As System.EventAr
     Try
         ReadTextToBBS()
     Catch ex As Exception
-        lstBBS.Text = "readme file not found!"
+        MsgBox("readme file not found!")
     End Try
 End Sub
 

@@ -18,8 +18,11 @@ Public Class frmBBSTests
     End Sub
 
     <Fact>
-    Public Sub NoReadmeLeavesTheListEmpty()
+    Public Sub NoReadmeLeavesTheListEmptyAndSaysSo()
         File.Delete(readme)
-        Assert.Empty(ListedLines())
+        Using answerer As New DialogAnswerer(Nothing)
+            Assert.Empty(ListedLines())
+            Assert.Equal(New String() {"readme file not found!"}, answerer.Messages)
+        End Using
     End Sub
 End Class
