@@ -208,7 +208,7 @@ Public Class frmScheduler
 
     End Function
 
-    Private Sub Picturebox1_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles PictureBox2.DragDrop
+    Private Sub PictureBox2_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles PictureBox2.DragDrop
         Dim strFileName As String
         Dim astrFiles() As String
         Dim myformats() As String = e.Data.GetFormats(True)
@@ -303,7 +303,7 @@ Public Class frmScheduler
         Return strDestFileName
 
     End Function
-    Private Sub PictureBox1_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles PictureBox2.DragEnter
+    Private Sub PictureBox2_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles PictureBox2.DragEnter
 
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             e.Effect = DragDropEffects.Copy
@@ -353,7 +353,7 @@ Public Class frmScheduler
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmScheduler_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.lblHelp.Text = My.Resources.InfInstructions
 
