@@ -211,7 +211,6 @@ Public Class frmScheduler
     Private Sub PictureBox2_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles PictureBox2.DragDrop
         Dim strFileName As String
         Dim astrFiles() As String
-        Dim myformats() As String = e.Data.GetFormats(True)
         astrFiles = Nothing
 
         Try
@@ -286,8 +285,6 @@ Public Class frmScheduler
             End If
         Catch ex As Exception
             MsgBox(My.Resources.ErrDragDropError, MsgBoxStyle.Exclamation, My.Resources.InfProdName)
-        Finally
-
         End Try
 
     End Sub
@@ -296,8 +293,6 @@ Public Class frmScheduler
         Dim strDestFileName As String
 
         strSourceFileName = MySourceFile
-        RenameExtension = System.IO.Path.GetExtension(strSourceFileName)
-
         strDestFileName = System.IO.Path.ChangeExtension(strSourceFileName, ".dat")
 
         Return strDestFileName
