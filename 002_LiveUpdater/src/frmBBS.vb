@@ -12,20 +12,16 @@ Partial Public Class frmBBS
 
 Private Sub ReadTextToBBS()
     ' Any failure, including a missing readme, is handed on to the caller, which reports it.
-    Try
-        Dim line As String
-        Dim rdr As IO.StreamReader = New IO.StreamReader(SharedThings.GetThisDir + "\readme.txt")
-        Do
-            line = rdr.ReadLine()
-            ' Nothing marks end of file; blank lines are still listed.
-            If line IsNot Nothing Then
-                lstBBS.Items.Add(line)
-            End If
-        Loop Until line Is Nothing
-        rdr.Close()
-    Catch ex As Exception
-        Throw
-    End Try
+    Dim line As String
+    Dim rdr As IO.StreamReader = New IO.StreamReader(SharedThings.GetThisDir + "\readme.txt")
+    Do
+        line = rdr.ReadLine()
+        ' Nothing marks end of file; blank lines are still listed.
+        If line IsNot Nothing Then
+            lstBBS.Items.Add(line)
+        End If
+    Loop Until line Is Nothing
+    rdr.Close()
 End Sub
 
 
